@@ -49,13 +49,12 @@ Public Class CopyBox
 
     Private Sub CBfehlerLog_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CBfehlerLog.CheckedChanged
         If CBfehlerLog.Checked = True Then
-            ' MaximumSize caps this at 700, so 1000 simply opens the form to its full height to
-            ' show the error list.
-            Me.Height = 1000
+            ' Opens the form to its full height (MaximumSize) to show the error list.
+            Me.Height = Me.MaximumSize.Height
             Me.CenterToScreen()
         Else
-            ' MinimumSize raises 0 to 228, so this shrinks the form back to its smallest height.
-            Me.Height = 0
+            ' Shrinks the form back to its smallest height (MinimumSize).
+            Me.Height = Me.MinimumSize.Height
             Me.CenterToScreen()
         End If
     End Sub

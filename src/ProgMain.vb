@@ -356,6 +356,9 @@ Partial Public Class ProgMain
                 DatenbankOK = True
                 createDB = False
                 BTNEditList.Enabled = True
+                BTNAlles.Enabled = True
+                BTNinstall.Enabled = True
+                BTNwaehlen.Enabled = True
             Else
                 If File.Exists(Datenbankpath & DatenbankName) Then
                     Try
@@ -961,7 +964,7 @@ Partial Public Class ProgMain
 #Region "Liste für Systemordner anlegen"
     Sub SetSystemOrdnerList()
         SysOrdnerList.Add("Anwendungsdaten")
-        SysOrdnerList.Add("Lokale(Anwendungsdaten")
+        SysOrdnerList.Add("Lokale Anwendungsdaten")
         SysOrdnerList.Add("Alle Benutzer Anwendungsdaten")
         SysOrdnerList.Add("EigeneDateien")
         SysOrdnerList.Add("Gemeinsame / Öffentliche Dokumente")
@@ -1324,7 +1327,7 @@ Partial Public Class ProgMain
         Public Shared ReadOnly SamplePictures As Guid
         Public Shared ReadOnly SamplePlaylists As Guid
         Public Shared ReadOnly SampleVideos As Guid
-        Public Shared ReadOnly SavedGames As Guid
+        Public Shared ReadOnly SavedGames As Guid = New Guid("4C5C32FF-BB9D-43b0-B5B4-2D72E54EAAA4")
         Public Shared ReadOnly SavedSearches As Guid
         Public Shared ReadOnly SEARCH_CSC As Guid
         Public Shared ReadOnly SEARCH_MAPI As Guid
