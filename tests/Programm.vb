@@ -47,10 +47,13 @@ Public MustInherit Class ProgrammTest
                 Dim Dialog As Object = f.GetType.GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)
                 If TypeOf Dialog Is FolderBrowserDialog Then
                     CType(Dialog, FolderBrowserDialog).SelectedPath = CStr(Antworten.Dequeue)
+                    f.DialogResult = DialogResult.OK
                 Else
-                    CType(Dialog, FileDialog).FileName = CStr(Antworten.Dequeue)
+                    ' Wie ein Benutzer: den Dateinamen eintragen und "Öffnen" klicken.
+                    Dim Feld2 = Function(n As String) GetType(FileDialog).GetField(n, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Dialog)
+                    CType(Feld2("fileNameComboBox"), ComboBox).Text = CStr(Antworten.Dequeue)
+                    CType(Feld2("openSaveButton"), Button).PerformClick()
                 End If
-                f.DialogResult = DialogResult.OK
             End If
         Next
     End Sub
@@ -73,6 +76,14 @@ Public MustInherit Class ProgrammTest
         Return Haupt
     End Function
 
+    ''' <summary>Öffnet die Datenbank-Verwaltung über den Button "Einstellungen" des Hauptfensters.</summary>
+    Protected Function Verwaltung() As DatenbankVerwaltung
+        Starten().BTNEditList.PerformClick()
+        Dim Editor As DatenbankVerwaltung = MyProject.Forms.DatenbankVerwaltung
+        Warten(Function() Editor.LBLDB1Info1.Text.StartsWith("Benutzer Datenbank"))
+        Return Editor
+    End Function
+
     ''' <summary>Legt Datenbank.mdb mit dem Code des Programms an, mit der Zeile "infos" und den Einträgen.</summary>
     Protected Sub Datenbank(ParamArray Eintraege()() As String)
         Dim Haupt As New ProgMain
@@ -89,9 +100,12 @@ Public MustInherit Class ProgrammTest
         Return {Name, Ordner1, Ordner2, (Ordner2 <> "").ToString, "False", "False", "-1", "-1"}
     End Function
 
-    ''' <summary>Legt einen Ordner im Profil des Tests an, mit den genannten Dateien.</summary>
+    ''' <summary>
+    ''' Legt einen Ordner im Profil des Tests an, mit den genannten Dateien. Der Pfad wird wie unter
+    ''' Windows mit "\" geschrieben (MONO_IOMAP), da das Programm "/" in Ordnern zurückweist.
+    ''' </summary>
     Protected Function Ordner(Name As String, ParamArray Dateien() As String) As String
-        Dim Pfad As String = Directory.CreateDirectory(Path.Combine(Profil, Name)).FullName
+        Dim Pfad As String = Directory.CreateDirectory(Path.Combine(Profil, Name)).FullName.Replace("/", "\")
         For Each d In Dateien
             File.WriteAllText(Path.Combine(Pfad, d), d)
         Next
