@@ -158,4 +158,67 @@ Public Class ProgMainTests
         Assert.Equal(MyProject.Application.Info.Copyright, Box.LBLCopyright.Text)
     End Sub
 
+    <Fact>
+    Public Sub Sichern_NurUpdaten_KopiertNurNeuereDateien()
+        Dim Quelle = Ordner("Q", "neu.txt", "alt.txt")
+        Dim Ziel = Ordner("Backup")
+        Dim Sicherung = Ordner(Path.Combine("Backup", "A"), "neu.txt", "alt.txt")
+        For Each d In {"neu.txt", "alt.txt"}
+            Dim Zeit = If(d = "neu.txt", New Date(2000, 1, 1), Date.Now.AddDays(1))
+            File.WriteAllText(Path.Combine(Sicherung, d), "gesichert")
+            File.SetLastWriteTime(Path.Combine(Sicherung, d), Zeit)
+            File.SetLastAccessTime(Path.Combine(Sicherung, d), Zeit)
+        Next
+        Datenbank(Eintrag("A", Quelle))
+        Dim Haupt = Starten()
+        Haupt.TBverzeichnis.Text = Ziel
+        Haupt.CLBProgramme.SetItemChecked(0, True)
+        Haupt.BTNsichern.PerformClick()
+        Assert.Equal("neu.txt", File.ReadAllText(Path.Combine(Sicherung, "neu.txt")))
+        Assert.Equal("gesichert", File.ReadAllText(Path.Combine(Sicherung, "alt.txt")))
+        Haupt.CBNurUpdaten.Checked = False
+        Haupt.BTNsichern.PerformClick()
+        Assert.Equal("alt.txt", File.ReadAllText(Path.Combine(Sicherung, "alt.txt")))
+    End Sub
+
+    <Fact>
+    Public Sub Sichern_FehlenderOrdner_StehtInDerFehlerliste()
+        Datenbank(Eintrag("A", Ordner("A1") & "\fehlt"))
+        Dim Haupt = Starten()
+        Haupt.TBverzeichnis.Text = Ordner("Backup")
+        Haupt.CLBProgramme.SetItemChecked(0, True)
+        Haupt.BTNsichern.PerformClick()
+        Assert.StartsWith("Leider konnten nicht alle Profile und Einstellungen gesichert werden", Meldungen.Last)
+        Assert.Contains("-DIR- " & Ordner("A1") & "\fehlt\ wurde nicht gefunden!", MyProject.Forms.CopyBox.LBFehler.Items.Cast(Of String))
+        Assert.Equal({""}, Lesen("dir", "info"))
+    End Sub
+
+    <Fact>
+    Public Sub Sichern_OhneAuswahl_SuchtDieInstalliertenProgramme()
+        Dim A1 = Ordner("A1", "a.txt")
+        Datenbank(Eintrag("A", A1), Eintrag("B", Ordner("A1") & "\fehlt"))
+        Dim Haupt = Starten()
+        Dim Ziel = Ordner("Backup")
+        Haupt.TBverzeichnis.Text = Ziel
+        Haupt.BTNsichern.PerformClick()
+        Assert.Equal({0}, Haupt.CLBProgramme.CheckedIndices.Cast(Of Integer))
+        Assert.True(File.Exists(Path.Combine(Ziel, "A", "a.txt")))
+        Directory.Delete(A1, True)
+        Haupt.CLBProgramme.SetItemChecked(0, False)
+        Haupt.BTNsichern.PerformClick()
+        Assert.Equal("Achtung, es wurde kein Programm / Spiel ausgewählt", Meldungen.Last)
+    End Sub
+
+    <Fact>
+    Public Sub Start_FaerbtDieLetzteSicherungNachIhremAlter()
+        Datenbank()
+        For Each Alter In {14, 24, 25}
+            Sql("update info set dir = ?", {CStr(Date.Today.AddDays(-Alter))})
+            Dim Haupt = Starten()
+            Assert.Equal(If(Alter < 15, Color.Green, If(Alter < 25, Color.DarkOrange, Color.Red)), Haupt.LabelLastBackup.ForeColor)
+            Assert.Contains(CStr(Date.Today.AddDays(-Alter)), Haupt.LabelLastBackup.Text)
+            MyProject.Forms.ProgMain = Nothing
+        Next
+    End Sub
+
 End Class
