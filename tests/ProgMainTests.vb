@@ -30,10 +30,8 @@ Public Class ProgMainTests
     Public Sub BeschaedigteDatenbank_WirdGeloescht_NeinErstelltKeine()
         File.WriteAllText(Path.Combine(Exe, "Datenbank.mdb"), "kaputt")
         Antworte(MsgBoxResult.No)
-        Dim Haupt = MyProject.Forms.ProgMain
-        Haupt.Show()
-        Warten(Function() Meldungen.Count = 1)
-        Assert.StartsWith("Auf die Datenbank konnte nicht zugegriffen werden.", Meldungen(0))
+        Dim Haupt = Starten()
+        Assert.StartsWith("Auf die Datenbank konnte nicht zugegriffen werden.", Meldungen.Single)
         Assert.False(File.Exists(Path.Combine(Exe, "Datenbank.mdb")))
         Assert.Empty(Haupt.CLBProgramme.Items)
     End Sub

@@ -65,14 +65,15 @@ Public MustInherit Class ProgrammTest
             Application.DoEvents()
             Threading.Thread.Sleep(10)
         Loop
-        Assert.True(Bedingung(), "Bedingung nicht erreicht. " & Exe & " Meldungen: " & String.Join(" | ", Meldungen))
+        Assert.True(Bedingung(), "Bedingung nicht erreicht. Meldungen: " & String.Join(" | ", Meldungen))
     End Sub
 
     ''' <summary>Öffnet das Hauptfenster, wie das Programm es als MainForm zeigt.</summary>
     Protected Function Starten() As ProgMain
         Dim Haupt As ProgMain = MyProject.Forms.ProgMain
         Haupt.Show()
-        Warten(Function() Haupt.BTNEditList.Enabled OrElse MyProject.Forms.DatenbankVerwaltung.Visible)
+        ' Settings_load setzt am Ende von ProgMain_Shown immer den Sicherungsordner.
+        Warten(Function() Haupt.TBverzeichnis.Text <> "")
         Return Haupt
     End Function
 
@@ -112,9 +113,9 @@ Public MustInherit Class ProgrammTest
         Return Pfad
     End Function
 
-    ''' <summary>Führt einen SQL-Befehl auf einer Datenbank beim Programm aus (ohne Name: Datenbank.mdb).</summary>
-    Protected Sub Sql(Befehl As String, Optional Werte() As String = Nothing, Optional Datei As String = "Datenbank.mdb")
-        Dim con As New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Path.Combine(Exe, Datei))
+    ''' <summary>Führt einen SQL-Befehl auf Datenbank.mdb aus.</summary>
+    Protected Sub Sql(Befehl As String, Optional Werte() As String = Nothing)
+        Dim con As New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Path.Combine(Exe, "Datenbank.mdb"))
         Dim cmd As New OleDbCommand(Befehl, con)
         For Each w In If(Werte, {})
             cmd.Parameters.AddWithValue("?", w)

@@ -40,4 +40,19 @@ Public Class UpdateTests
         Assert.All(Meldungen, Sub(m) Assert.Contains("wurde nicht vollständig heruntergeladen!", m))
     End Sub
 
+    <Fact>
+    Public Sub Start_NachUpdate_MeldetErfolgOderFehler()
+        Datenbank()
+        File.WriteAllText(Path.Combine(Exe, "Update.done"), "")
+        Dim Haupt = Starten()
+        Assert.Equal("Update auf neue Version " & Haupt.Version & " erfolgreich beendet", Meldungen.Single)
+        Assert.False(File.Exists(Path.Combine(Exe, "Update.done")))
+        MyProject.Forms.ProgMain = Nothing
+        File.WriteAllText(Path.Combine(Exe, "updatedone.txt"), "")
+        File.WriteAllText(Path.Combine(Exe, "update.bat"), "")
+        Starten()
+        Assert.StartsWith("Fehler bei Update auf neue Version", Meldungen.Last)
+        Assert.False(File.Exists(Path.Combine(Exe, "update.bat")))
+    End Sub
+
 End Class
