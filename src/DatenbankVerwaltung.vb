@@ -1281,12 +1281,11 @@ Public Class DatenbankVerwaltung
         ' An empty tool version from the web info skips the update check.
         If DBToolVersion = "" Then Exit Sub '<- Wenn kein Update testen
 
-        ' The first two characters are dropped and the rest is read as a number. A value such as
-        ' "V.2.1" gives 2.1. Versions compare as decimals, so 2.10 counts as equal to 2.1 and
-        ' lower than 2.9.
-        Dim ThisToolVersion As Double = Val(ProgMain.Version.Remove(0, 2))
+        ' The first two characters are dropped and the rest is read as a version. A value such as
+        ' "V.2.1" gives 2.1. Versions compare part by part, so 2.10 is higher than 2.9.
+        Dim ThisToolVersion As New System.Version(ProgMain.Version.Remove(0, 2))
 
-        Dim LatestToolVersion As Double = Val(DBToolVersion)
+        Dim LatestToolVersion As New System.Version(DBToolVersion)
 
         If ThisToolVersion >= LatestToolVersion Then Exit Sub
 
@@ -1347,7 +1346,7 @@ Public Class DatenbankVerwaltung
 
             If CBsystemOrdner2.Checked Then
 
-                SetSystemOrdner() '<- wenn es ein Systemordner ist
+                If Not CBsystemOrdner1.Checked Then SetSystemOrdner() '<- wenn es ein Systemordner ist (sonst schon oben gesetzt)
 
                 InputOrdner2 = InputOrdner2 + "\" + TBProgrammOrdner2.Text + "\"
 
@@ -1831,7 +1830,7 @@ Public Class DatenbankVerwaltung
             If LBdb1.SelectedIndex >= 0 Then
 
                 ' Only entries marked "Neu! - " may be removed on the import tab.
-                If LBdb1.SelectedItem.Contains("Neu") Then
+                If LBdb1.SelectedItem.StartsWith("Neu! - ") Then
 
                     BTNentfernen.Enabled = True
 
@@ -1879,6 +1878,8 @@ Public Class DatenbankVerwaltung
                 MsgBox("Achtung Ihre Datenbank ist veraltete!" + vbNewLine + "Diese Funktionen können Sie leider nicht nutzen!", MsgBoxStyle.Critical, "Datenbank zu alt")
 
                 BTNSaveSettings.Enabled = False
+
+                DatenbankDB1Init()
 
             Else
 
@@ -1956,12 +1957,12 @@ Public Class DatenbankVerwaltung
 
         con.Open()
 
-        ' One Try covers the whole loop, so the first insert that fails ends the loop.
-        Try
+        ' Each insert has its own Try, so an insert that fails only loses that entry.
+        Dim i As Integer
 
-            Dim i As Integer
+        For i = 0 To DB1name.Count - 1 '<- Neue Einträge schreiben
 
-            For i = 0 To DB1name.Count - 1 '<- Neue Einträge schreiben
+            Try
 
                 SetCommand("insert into programme(ProgrammName, ProgrammOrdner1, ProgrammOrdner2, MultiOrdner, SystemOrdner1, SystemOrdner2, SysOrdnerPath1 ,SysOrdnerPath2)values (?, ?, ?, ?, ?, ?, ?, ?)",
                            DB1name(i).Replace("'", "##39##") & "", DB1ordner1(i).Replace("'", "##39##") & "", DB1ordner2(i).Replace("'", "##39##") & "",
@@ -1969,13 +1970,13 @@ Public Class DatenbankVerwaltung
 
                 DBcmd.ExecuteNonQuery()
 
-            Next
+            Catch ex As Exception
 
-        Catch ex As Exception
+                MsgBox(ex.Message)
 
-            MsgBox(ex.Message)
+            End Try
 
-        End Try
+        Next
 
         DBcmd.Parameters.Clear()
 

@@ -466,7 +466,7 @@ Partial Public Class ProgMain
         Catch
 
         End Try
-        reader.Close()
+        If reader IsNot Nothing Then reader.Close()
         con.Close()
 
         If Settings_Name.Count = 0 Then
@@ -493,7 +493,7 @@ Partial Public Class ProgMain
             If System.IO.File.Exists(UpdateVerzeichnis & "\" & UpdDatei) And UpdFehler = False Then
                 UpdWebVersion = My.Computer.FileSystem.ReadAllText(UpdateVerzeichnis & "\" & UpdDatei)
 
-                If Version.Remove(0, 2) < UpdWebVersion.Remove(0, 2) Then
+                If New System.Version(Version.Remove(0, 2)) < New System.Version(UpdWebVersion.Trim.Remove(0, 2)) Then
                     If UpdateStartVonDBUpdate = False Then
                         If MsgBox("Achtung Ihre Version des Profile Einstellungen Power Tool ist veraltet!" & vbNewLine &
                                   " " & vbNewLine &
@@ -648,7 +648,7 @@ Partial Public Class ProgMain
                 Try
                     If CBNurUpdaten.Checked = True Then
                         If File.Exists(Ziel & "\" & datei.Name.ToString) Then
-                            If datei.LastWriteTime > File.GetLastAccessTime(Ziel & "\" & datei.Name.ToString) Then
+                            If datei.LastWriteTime > File.GetLastWriteTime(Ziel & "\" & datei.Name.ToString) Then
                                 System.IO.File.Copy(datei.FullName.ToString, Ziel & "\" & datei.Name.ToString, True)
                             End If
                             Stats()

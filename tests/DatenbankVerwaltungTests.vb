@@ -74,6 +74,14 @@ Public Class DatenbankVerwaltungTests
         Editor.BTNSortieren.PerformClick()
         Assert.Equal({"Anno", "Mafia", "Zelda"}, Lesen("ProgrammName", "programme"))
         Assert.Equal({"Anno", "Mafia", "Zelda"}, Editor.LBdb1.Items.Cast(Of String))
+        ' Jet nimmt in Text(255) nicht mehr als 255 Zeichen an; SQLite prüft das nicht.
+        Sql("update programme set ProgrammOrdner1 = ? where ProgrammName = 'Mafia'", {New String("m"c, 300)})
+        Sql("create trigger Text255 before insert on programme when length(new.ProgrammOrdner1) > 255 begin select raise(abort, 'Das Feld ist zu klein'); end")
+        Editor.BTNclear.PerformClick()
+        Antworte(MsgBoxResult.Yes)
+        Editor.BTNSortieren.PerformClick()
+        Assert.Contains("Das Feld ist zu klein", Meldungen.Last)
+        Assert.Equal({"Anno", "Zelda"}, Lesen("ProgrammName", "programme"))
     End Sub
 
     <Fact>
@@ -161,6 +169,13 @@ Public Class DatenbankVerwaltungTests
         Warten(Function() Editor.BTNDBspeichern.Enabled)
         Editor.BTNDBspeichern.PerformClick()
         Assert.Equal({"A", "D", "B"}, Lesen("ProgrammName", "programme"))
+        ' Der Einstellungen-Tab liest die eigene Liste, auch bei einer veralteten Datenbank.
+        Editor.TabControlEditDB.SelectedIndex = 1
+        Antworte(Datei, MsgBoxResult.No)
+        Editor.BTNimportDB.PerformClick()
+        MyProject.Forms.ProgMain.oldDBfound = True
+        Editor.TabControlEditDB.SelectedIndex = 2
+        Assert.Equal({"A", "D", "B"}, Editor.LBdb1.Items.Cast(Of String))
     End Sub
 
     <Fact>

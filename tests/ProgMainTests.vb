@@ -34,6 +34,13 @@ Public Class ProgMainTests
         Assert.StartsWith("Auf die Datenbank konnte nicht zugegriffen werden.", Meldungen.Single)
         Assert.False(File.Exists(Path.Combine(Exe, "Datenbank.mdb")))
         Assert.Empty(Haupt.CLBProgramme.Items)
+        ' Über 90 000 Bytes: die Verbindung scheitert beim Lesen, der Start läuft weiter.
+        MyProject.Forms.ProgMain = Nothing
+        File.WriteAllText(Path.Combine(Exe, "Datenbank.mdb"), New String("x"c, 100000))
+        Antworte(MsgBoxResult.OK, MsgBoxResult.Yes)
+        Starten()
+        Assert.True(File.Exists(Path.Combine(Exe, "OLDDatenbank.mdb")))
+        Assert.Equal({"infos"}, Lesen("name", "info"))
     End Sub
 
     <Fact>
@@ -165,7 +172,7 @@ Public Class ProgMainTests
             Dim Zeit = If(d = "neu.txt", New Date(2000, 1, 1), Date.Now.AddDays(1))
             File.WriteAllText(Path.Combine(Sicherung, d), "gesichert")
             File.SetLastWriteTime(Path.Combine(Sicherung, d), Zeit)
-            File.SetLastAccessTime(Path.Combine(Sicherung, d), Zeit)
+            File.SetLastAccessTime(Path.Combine(Sicherung, d), Date.Now.AddDays(1)) ' seit der Sicherung gelesen
         Next
         Datenbank(Eintrag("A", Quelle))
         Dim Haupt = Starten()

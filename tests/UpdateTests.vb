@@ -11,7 +11,7 @@ Public Class UpdateTests
 
     <Fact>
     Public Sub ToolUpdaten_GleicheVersion_KeinUpdate()
-        Dim Haupt = Version("V.1.0")
+        Dim Haupt = Version("V.1.0" & vbNewLine)
         Haupt.BTNUpdaten.PerformClick()
         Assert.StartsWith("Es ist kein Update für das Profile Einstellungen Power Tool verfügbar!", Meldungen.Single)
         Assert.False(File.Exists(Path.Combine(Exe, "PEPTversion.txt")))
