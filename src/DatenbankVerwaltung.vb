@@ -337,8 +337,6 @@ Public Class DatenbankVerwaltung
         ' first makes the delete and inserts below hit the user database.
         DatenbankDB1Init()
 
-        Dim i As Integer
-
         Try
 
             con.Open()
@@ -347,7 +345,7 @@ Public Class DatenbankVerwaltung
             ' its own open and close. An insert that fails only loses that entry.
             DBcmd.CommandText = "delete from programme " '<- Alte Einträge löschen
 
-            i = DBcmd.ExecuteNonQuery
+            DBcmd.ExecuteNonQuery()
 
         Catch ex As Exception
 
@@ -370,7 +368,7 @@ Public Class DatenbankVerwaltung
                            DB1name(ii).Replace("'", "##39##") & "", DB1ordner1(ii).Replace("'", "##39##") & "", DB1ordner2(ii).Replace("'", "##39##") & "",
                            DB1multiordner(ii) & "", DB1sysOrdner1(ii) & "", DB1sysOrdner2(ii) & "", DB1sysOrdnerPath1(ii) & "", DB1sysOrdnerPath2(ii) & "")
 
-                i = DBcmd.ExecuteNonQuery
+                DBcmd.ExecuteNonQuery()
 
             Catch ex As Exception
 
@@ -458,7 +456,6 @@ Public Class DatenbankVerwaltung
         TBName.Enabled = True
         change = False
         FreigabeVergleich = False
-        FreigabeVergleich = False
         BTNtest.BackColor = Color.Empty
         BTNtest.UseVisualStyleBackColor = True
         BTNdel.Enabled = False
@@ -521,7 +518,7 @@ Public Class DatenbankVerwaltung
 
         ' Each entry is joined into one "|"-separated line so that sorting the lines moves all
         ' eight fields together. The name comes first, so it decides the order.
-        Dim TempArray(), SingleLine, SingleLine2 As String
+        Dim TempArray() As String
 
         '*****alphabetisch Sortieren------------------------------------------
 
@@ -561,11 +558,7 @@ Public Class DatenbankVerwaltung
 
         For i = 0 To AzArray.Count - 1
 
-            SingleLine = (AzArray(i)) '<- Die einzelne Zeile 1 Array aufteilen
-
-            SingleLine2 = SingleLine '<- Hilfsvariable
-
-            TempArray = SingleLine2.Split("|") '<- Array Bilden und mit Split aufteilen
+            TempArray = AzArray(i).Split("|") '<- Array Bilden und mit Split aufteilen
 
             DB1name.Add(TempArray(0)) '<- Neue Eingaben an die Datensätze anhängen alphabetisch sortiert
 
@@ -707,15 +700,13 @@ Public Class DatenbankVerwaltung
 
         End If
 
-        Dim i As Integer
-
         Try
 
             con.Open()
 
             SetCommand("delete from programme where ProgrammName = ?", DB1name(LBdb1.SelectedIndex).Replace("'", "##39##") & "")
 
-            i = DBcmd.ExecuteNonQuery
+            DBcmd.ExecuteNonQuery()
 
         Catch ex As Exception
 
@@ -826,7 +817,7 @@ Public Class DatenbankVerwaltung
 
             ' A trailing backslash leaves an empty last segment, which is skipped. "C:\Data\Foo\"
             ' gives the name "Foo".
-            InputOrdner1Array = TBProgrammOrdner1.Text.ToString.Split("\")
+            InputOrdner1Array = TBProgrammOrdner1.Text.Split("\")
 
             For i As Integer = InputOrdner1Array.Count - 1 To 0 Step -1
 
@@ -980,8 +971,6 @@ Public Class DatenbankVerwaltung
     End Sub
     Public Sub EintragEinfügen()
 
-        Dim i As Integer
-
         Try
 
             con.Open()
@@ -990,7 +979,7 @@ Public Class DatenbankVerwaltung
                        TBName.Text.Replace("'", "##39##"), TBProgrammOrdner1.Text.Replace("'", "##39##"), TBProgrammOrdner2.Text.Replace("'", "##39##"),
                        CBMultiOrdner.Checked & "", CBsystemOrdner1.Checked & "", CBsystemOrdner2.Checked & "", ComboBox1.SelectedIndex & "", ComboBox2.SelectedIndex & "")
 
-            i = DBcmd.ExecuteNonQuery
+            DBcmd.ExecuteNonQuery()
 
         Catch ex As Exception
 
@@ -1012,7 +1001,7 @@ Public Class DatenbankVerwaltung
     End Sub
     ''' <summary>
     ''' On cancel, Verzeichnis keeps the value passed in, so callers passing Nothing clear their
-    ''' text box. The later ShowNewFolderButton assignment wins.
+    ''' text box.
     ''' </summary>
     Public Sub FolderBrowser(ByRef Verzeichnis As String, ByVal NewFolderButton As Boolean)  '<- Ordnerauswahl
 
@@ -1021,8 +1010,6 @@ Public Class DatenbankVerwaltung
         With FolderBrowserDialog
 
             .Description = "Bitte geben Sie den Quell Ordner an"
-
-            .ShowNewFolderButton = False
 
             .RootFolder = System.Environment.SpecialFolder.MyComputer
 
@@ -1065,9 +1052,9 @@ Public Class DatenbankVerwaltung
 
             LBLDB2help.Visible = False
 
-            If IO.File.Exists(OpenDB.FileName.ToString) = True Then
+            If IO.File.Exists(OpenDB.FileName) = True Then
 
-                con.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" + OpenDB.FileName.ToString
+                con.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" + OpenDB.FileName
 
                 DBcmd.Connection = con
 

@@ -89,7 +89,7 @@ Partial Public Class ProgMain
         LBLVersion.Text = Version
         ReadSystemInfos()
         SetSystemOrdnerList()
-        Me.Text = String.Format(My.Application.Info.AssemblyName)
+        Me.Text = My.Application.Info.AssemblyName
         ToolTip()
         CBNurUpdaten.Checked = True
     End Sub
@@ -592,7 +592,7 @@ Partial Public Class ProgMain
         Try
             Dim subdir As System.IO.DirectoryInfo
             For Each subdir In dir.GetDirectories()
-                FBDateiInfoAuswerten(subdir.FullName.ToString)
+                FBDateiInfoAuswerten(subdir.FullName)
             Next
 
         Catch ex As Exception
@@ -631,14 +631,14 @@ Partial Public Class ProgMain
         'Kopiere Dateien
         Try
             For Each datei As IO.FileInfo In dir.GetFiles()
-                Dateiname = datei.Name.ToString
+                Dateiname = datei.Name
                 DateiByte = datei.Length
                 If CopyBox.KopierenAbbrechen = True Then
                     Exit Sub
                 End If
                 Try
-                    If System.IO.File.Exists(Ziel & "\" & datei.Name.ToString) Then
-                        File.SetAttributes(Ziel & "\" & datei.Name.ToString, FileAttributes.Normal)
+                    If System.IO.File.Exists(Ziel & "\" & datei.Name) Then
+                        File.SetAttributes(Ziel & "\" & datei.Name, FileAttributes.Normal)
                     End If
                 Catch
                     Fehler = True
@@ -647,18 +647,18 @@ Partial Public Class ProgMain
 
                 Try
                     If CBNurUpdaten.Checked = True Then
-                        If File.Exists(Ziel & "\" & datei.Name.ToString) Then
-                            If datei.LastWriteTime > File.GetLastWriteTime(Ziel & "\" & datei.Name.ToString) Then
-                                System.IO.File.Copy(datei.FullName.ToString, Ziel & "\" & datei.Name.ToString, True)
+                        If File.Exists(Ziel & "\" & datei.Name) Then
+                            If datei.LastWriteTime > File.GetLastWriteTime(Ziel & "\" & datei.Name) Then
+                                System.IO.File.Copy(datei.FullName, Ziel & "\" & datei.Name, True)
                             End If
                             Stats()
                         Else
-                            System.IO.File.Copy(datei.FullName.ToString, Ziel & "\" & datei.Name.ToString, Ueberschreiben)
+                            System.IO.File.Copy(datei.FullName, Ziel & "\" & datei.Name, Ueberschreiben)
                             Stats()
                         End If
                     Else
-                        If System.IO.File.Exists(Ziel & "\" & datei.Name.ToString) = False Or Ueberschreiben = True Then
-                            System.IO.File.Copy(datei.FullName.ToString, Ziel & "\" & datei.Name.ToString, Ueberschreiben)
+                        If System.IO.File.Exists(Ziel & "\" & datei.Name) = False Or Ueberschreiben = True Then
+                            System.IO.File.Copy(datei.FullName, Ziel & "\" & datei.Name, Ueberschreiben)
                             Stats()
                         End If
                     End If
@@ -676,7 +676,7 @@ Partial Public Class ProgMain
         Try
             Dim subdir As System.IO.DirectoryInfo
             For Each subdir In dir.GetDirectories()
-                FBOrdnerCopy(subdir.FullName.ToString, Ziel & "\" & subdir.Name.ToString, Ueberschreiben)
+                FBOrdnerCopy(subdir.FullName, Ziel & "\" & subdir.Name, Ueberschreiben)
             Next
         Catch ex As Exception
             Fehler = True
@@ -800,7 +800,7 @@ Partial Public Class ProgMain
                 If Settings_Name(i).ToString.ToLower = "infos" Then
                     If Not Settings_Dir(i) = Nothing Then
                         LastBackup = CDate(Settings_Dir(i))
-                        Dim LastBackupDiff As String = DateDiff("d", CDate(LastBackup), Date.Today)
+                        Dim LastBackupDiff As Long = DateDiff("d", CDate(LastBackup), Date.Today)
 
                         If LastBackupDiff < 15 Then
                             LabelLastBackup.ForeColor = Color.Green
@@ -823,7 +823,6 @@ Partial Public Class ProgMain
 #Region "LastBackupWrite"
 
     Public Sub LastBackupWrite()
-        Dim rowsaffected As Integer
         Dim datum As String = DateTime.Now.Date
 
         Try
@@ -832,7 +831,7 @@ Partial Public Class ProgMain
             DBcmd.Parameters.Clear()
             DBcmd.Parameters.AddWithValue("@dir", datum)
 
-            rowsaffected = DBcmd.ExecuteNonQuery
+            DBcmd.ExecuteNonQuery()
 
         Catch ex As Exception
             MsgBox(ex.Message)
@@ -897,8 +896,7 @@ Partial Public Class ProgMain
                     DBcmd.CommandText = "insert into info(name, version, datum, dir, switch)values ('infos', '0.0', ?, '', " & False & " )"
                     DBcmd.Parameters.Clear()
                     DBcmd.Parameters.AddWithValue("@datum", CStr(DateTime.Now.Date))
-                    Dim rowsaffected As Integer
-                    rowsaffected = DBcmd.ExecuteNonQuery
+                    DBcmd.ExecuteNonQuery()
                 Catch ex As Exception
                     MsgBox(ex.Message, , "Start Infos Schreiben")
                 End Try
