@@ -212,16 +212,13 @@ Public Class DatenbankVerwaltung
                 ' A file under 100000 bytes counts as an incomplete download.
                 If InfoDB.Length < 100000 Then ' die WebDB ist kleiner als 100KB Größe
 
-                    ' Styles are summed: OkCancel 1 + AbortRetryIgnore 2 + DefaultButton2 256 =
-                    ' 259. The button bits 1 + 2 = 3 select Yes/No/Cancel, which is why the cases
-                    ' below test Yes, No and Cancel.
                     Select Case MsgBox("Achtung, die WebDatenbank wurde nicht vollständig heruntergeladen!" + vbNewLine + vbNewLine +
                                        "Sollte das Problem auch weiterhin auftreten laden Sie die Datenbank" + vbNewLine +
                                        "bitte manuell und kopieren Sie in das PEPT Verzeichnis" + vbNewLine +
                                        "" + Datenbankpath + "" + vbNewLine + vbNewLine +
                                        "Möchten Sie es noch einmal Versuchen? <Ja>" + vbNewLine +
                                        "oder möchten Sie jetzt die Update Seite aufrufen" + vbNewLine +
-                                       "und die Datenbank manuell downloaden? <Nein>", MsgBoxStyle.OkCancel + MsgBoxStyle.DefaultButton2 + MsgBoxStyle.AbortRetryIgnore, "Fehler bei DB Download")
+                                       "und die Datenbank manuell downloaden? <Nein>", MsgBoxStyle.YesNoCancel + MsgBoxStyle.DefaultButton2, "Fehler bei DB Download")
 
                         Case MsgBoxResult.Yes
 
