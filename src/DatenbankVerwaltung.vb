@@ -1031,7 +1031,7 @@ Public Class DatenbankVerwaltung
 
         Dim OpenDB As New OpenFileDialog
 
-        Dim startInputBox As String = My.Computer.FileSystem.CurrentDirectory
+        Dim StartVerzeichnis As String = My.Computer.FileSystem.CurrentDirectory
 
         With OpenDB
 
@@ -1039,7 +1039,7 @@ Public Class DatenbankVerwaltung
 
             .Title = "Hier der Name des Fensters"
 
-            .InitialDirectory = startInputBox
+            .InitialDirectory = StartVerzeichnis
 
             .FilterIndex = 1
 
@@ -2015,7 +2015,7 @@ Public Class DatenbankVerwaltung
             con.Close()
             Dim i As Integer
 
-            Dim DBversio As String = "0.0"
+            Dim DBVersion As String = "0.0"
 
             Dim DBdatum As String = "01.01.2000"
 
@@ -2025,7 +2025,7 @@ Public Class DatenbankVerwaltung
 
                     If Settings_Name(i).ToString.ToLower = "infos" Then
 
-                        DBversio = Settings_Version(i)
+                        DBVersion = Settings_Version(i)
 
                         DBdatum = Settings_Datum(i)
 
@@ -2035,10 +2035,10 @@ Public Class DatenbankVerwaltung
 
             End If
 
-            DB1InfoText = "Benutzer Datenbank:" + vbNewLine + vbNewLine & DB1name.Count & " Datenbank Einträge" + vbNewLine + "Datenbank Version: V." + DBversio + vbNewLine + "Letzte Änderung: " + DBdatum
+            DB1InfoText = "Benutzer Datenbank:" + vbNewLine + vbNewLine & DB1name.Count & " Datenbank Einträge" + vbNewLine + "Datenbank Version: V." + DBVersion + vbNewLine + "Letzte Änderung: " + DBdatum
             LBLDB1Info1.Text = DB1InfoText
             ' DB2Version tracks the user database version here, and DB1info_write stores it.
-            DB2Version = DBversio
+            DB2Version = DBVersion
         Catch
 
             con.Close()
