@@ -1863,17 +1863,15 @@ Public Class DatenbankVerwaltung
 
                 BTNSaveSettings.Enabled = False
 
-                DatenbankDB1Init()
-
             Else
 
                 BTNSaveSettings.Enabled = True
 
-                DatenbankDB1Init()
-
                 Settings_load()
 
             End If
+
+            DatenbankDB1Init()
 
             BTNSortieren.Enabled = True
 
